@@ -1,0 +1,83 @@
+Imports Shell32
+
+''' <summary>
+''' Each timer tick does one step, stops its own timer and starts the next, so every step runs once
+''' in order.
+''' </summary>
+Public Class ServerSettings
+    Dim draggable As Boolean
+    Dim mouseX As Integer
+    Dim mouseY As Integer
+    Dim wClient As New Net.WebClient
+    Dim serverpath As String = "C:\FiveMServerCreator\"
+    Dim resourcesfolder As String = serverpath & "\resources.zip"
+    Private Sub ServerSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Form1.Hide()
+        Timer1.Start()
+    End Sub
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        My.Application.DoEvents()
+        ' The download runs in the background, and Timer2's 30 second wait is all that lets it
+        ' finish before extraction.
+        wClient.DownloadFileAsync(New Uri("https://drive.google.com/uc?authuser=0&id=YOUR_FILE_ID&export=download"), serverpath & "\resources.zip")
+        Timer1.Stop()
+        Timer2.Start()
+    End Sub
+
+
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+        Dim shellApp As New Shell()
+        Dim destination As String = "C:\FiveMServerCreator\"
+        Dim ZipToUnpack As String = "C:\FiveMServerCreator\resources.zip"
+        ' ExtractToDirectory throws if a file it would write already exists in the destination
+        ' folder.
+        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
+        My.Application.DoEvents()
+        Timer2.Stop()
+        Timer3.Start()
+    End Sub
+
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
+        My.Computer.FileSystem.DeleteFile("C:\FiveMServerCreator\resources.zip")
+        My.Application.DoEvents()
+        ' wClient cannot start this download while the first one is still running; Timer4's 35
+        ' second wait has to cover it.
+        wClient.DownloadFileAsync(New Uri("https://runtime.fivem.net/artifacts/fivem/build_server_windows/master/858-5a372a73ecf3318576f4196825d18e184227dd55/server.zip"), serverpath & "\server.zip")
+
+        My.Application.DoEvents()
+        Timer4.Start()
+        Timer3.Stop()
+
+    End Sub
+
+    Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
+
+        Dim shellApp As New Shell()
+        Dim destination As String = "C:\FiveMServerCreator\"
+        Dim ZipToUnpack As String = "C:\FiveMServerCreator\server.zip"
+        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
+        My.Application.DoEvents()
+        My.Computer.FileSystem.DeleteFile("C:\FiveMServerCreator\server.zip")
+        Me.Close()
+        Form1.Show()
+    End Sub
+    Private Sub ServerSettings_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
+        draggable = True 'change value of draggable to True 
+        ' This is the cursor's offset from the form's corner. With the cursor at X 500 and Left at
+        ' 420 it is 80, so moving the cursor to 600 sets Left to 520.
+        mouseX = Cursor.Position.X - Me.Left 'change the mouseX variable to current X position of the mouse - the current left-most position of the form
+        mouseY = Cursor.Position.Y - Me.Top 'change the mouseY variable to current Y position of the mouse - the current top-most position of the form
+    End Sub
+
+    Private Sub ServerSettings_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
+        If draggable = True Then
+            Me.Top = Cursor.Position.Y - mouseY 'Change the form's top Y coordinate
+            Me.Left = Cursor.Position.X - mouseX
+        Else
+            Exit Sub
+        End If
+    End Sub
+    Private Sub ServerSettings_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
+        draggable = False
+    End Sub
+End Class
