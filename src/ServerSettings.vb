@@ -9,7 +9,7 @@ Public Class ServerSettings
     Dim mouseX As Integer
     Dim mouseY As Integer
     Dim wClient As New Net.WebClient
-    Dim serverpath As String = "C:\FiveMServerCreator\"
+    Friend serverpath As String = "C:\FiveMServerCreator\"
     Dim resourcesfolder As String = serverpath & "\resources.zip"
     Private Sub ServerSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Form1.Hide()
