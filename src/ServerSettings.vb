@@ -19,7 +19,7 @@ Public Class ServerSettings
         My.Application.DoEvents()
         ' The download runs in the background, and Timer2's 30 second wait is all that lets it
         ' finish before extraction.
-        wClient.DownloadFileAsync(New Uri("https://drive.google.com/uc?authuser=0&id=YOUR_FILE_ID&export=download"), serverpath & "\resources.zip")
+        wClient.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ResourcesUrl")), serverpath & "\resources.zip")
         Timer1.Stop()
         Timer2.Start()
     End Sub
@@ -27,8 +27,8 @@ Public Class ServerSettings
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         Dim shellApp As New Shell()
-        Dim destination As String = "C:\FiveMServerCreator\"
-        Dim ZipToUnpack As String = "C:\FiveMServerCreator\resources.zip"
+        Dim destination As String = serverpath
+        Dim ZipToUnpack As String = resourcesfolder
         ' ExtractToDirectory throws if a file it would write already exists in the destination
         ' folder.
         System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
@@ -38,11 +38,11 @@ Public Class ServerSettings
     End Sub
 
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
-        My.Computer.FileSystem.DeleteFile("C:\FiveMServerCreator\resources.zip")
+        My.Computer.FileSystem.DeleteFile(resourcesfolder)
         My.Application.DoEvents()
         ' wClient cannot start this download while the first one is still running; Timer4's 35
         ' second wait has to cover it.
-        wClient.DownloadFileAsync(New Uri("https://runtime.fivem.net/artifacts/fivem/build_server_windows/master/858-5a372a73ecf3318576f4196825d18e184227dd55/server.zip"), serverpath & "\server.zip")
+        wClient.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ServerUrl")), serverpath & "\server.zip")
 
         My.Application.DoEvents()
         Timer4.Start()
@@ -53,11 +53,11 @@ Public Class ServerSettings
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
 
         Dim shellApp As New Shell()
-        Dim destination As String = "C:\FiveMServerCreator\"
-        Dim ZipToUnpack As String = "C:\FiveMServerCreator\server.zip"
+        Dim destination As String = serverpath
+        Dim ZipToUnpack As String = serverpath & "\server.zip"
         System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
         My.Application.DoEvents()
-        My.Computer.FileSystem.DeleteFile("C:\FiveMServerCreator\server.zip")
+        My.Computer.FileSystem.DeleteFile(ZipToUnpack)
         Me.Close()
         Form1.Show()
     End Sub
