@@ -3,6 +3,7 @@ Imports Shell32
 ''' <summary>
 ''' Each timer tick does one step, stops its own timer and starts the next, so every step runs once
 ''' in order.
+''' Timer2 and Timer4 tick without a step until their download has finished.
 ''' </summary>
 Public Class ServerSettings
     Dim draggable As Boolean
@@ -17,8 +18,7 @@ Public Class ServerSettings
     End Sub
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         My.Application.DoEvents()
-        ' The download runs in the background, and Timer2's 30 second wait is all that lets it
-        ' finish before extraction.
+        ' The download runs in the background; Timer2 waits until it has finished.
         wClient.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ResourcesUrl")), serverpath & "\resources.zip")
         Timer1.Stop()
         Timer2.Start()
@@ -26,12 +26,15 @@ Public Class ServerSettings
 
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+        If wClient.IsBusy Then Exit Sub
         Dim shellApp As New Shell()
         Dim destination As String = serverpath
         Dim ZipToUnpack As String = resourcesfolder
         ' ExtractToDirectory throws if a file it would write already exists in the destination
-        ' folder.
-        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
+        ' folder, so the archive is unpacked into a new folder and moved over it, replacing such files.
+        Dim unpacked As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, unpacked)
+        My.Computer.FileSystem.MoveDirectory(unpacked, destination, True)
         My.Application.DoEvents()
         Timer2.Stop()
         Timer3.Start()
@@ -40,8 +43,8 @@ Public Class ServerSettings
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
         My.Computer.FileSystem.DeleteFile(resourcesfolder)
         My.Application.DoEvents()
-        ' wClient cannot start this download while the first one is still running; Timer4's 35
-        ' second wait has to cover it.
+        ' Timer2 waited for the first download, so wClient is free for this one; Timer4 waits until
+        ' it has finished.
         wClient.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ServerUrl")), serverpath & "\server.zip")
 
         My.Application.DoEvents()
@@ -52,10 +55,13 @@ Public Class ServerSettings
 
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
 
+        If wClient.IsBusy Then Exit Sub
         Dim shellApp As New Shell()
         Dim destination As String = serverpath
         Dim ZipToUnpack As String = serverpath & "\server.zip"
-        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, destination)
+        Dim unpacked As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        System.IO.Compression.ZipFile.ExtractToDirectory(ZipToUnpack, unpacked)
+        My.Computer.FileSystem.MoveDirectory(unpacked, destination, True)
         My.Application.DoEvents()
         My.Computer.FileSystem.DeleteFile(ZipToUnpack)
         Me.Close()

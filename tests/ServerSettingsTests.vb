@@ -64,6 +64,10 @@ Public Class ServerSettingsTests
     Sub ButtonDownloadsBothArchivesAndUnpacksThemIntoTheServerFolder()
         Dim folder = Path.GetFullPath("C:\FiveMServerCreator\")
         If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        ' Files from an earlier setup are replaced.
+        Directory.CreateDirectory(Path.Combine(folder, "resources"))
+        File.WriteAllText(Path.Combine(folder, "resources/readme.txt"), "old")
+        File.WriteAllText(Path.Combine(folder, "server.cfg"), "old")
         Dim archives As New Dictionary(Of String, Byte()) From {
             {"/resources.zip", Archive("resources/sample/fxmanifest.lua", "resources/readme.txt")},
             {"/server.zip", Archive("server.cfg", "run.sh")}}
@@ -77,6 +81,8 @@ Public Class ServerSettingsTests
                 Sub()
                     For Each request In archives
                         Dim context = host.GetContext()
+                        ' Each download takes longer than the timers' interval.
+                        Threading.Thread.Sleep(1500)
                         asked.Add(context.Request.Url.AbsolutePath)
                         Dim body = archives(context.Request.Url.AbsolutePath)
                         context.Response.OutputStream.Write(body, 0, body.Length)
