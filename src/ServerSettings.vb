@@ -11,7 +11,7 @@ Public Class ServerSettings
     Dim mouseY As Integer
     Dim wClient As New Net.WebClient
     Friend serverpath As String = "C:\FiveMServerCreator\"
-    Dim resourcesfolder As String = serverpath & "\resources.zip"
+    Dim resourcesZip As String = serverpath & "\resources.zip"
     Private Sub ServerSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Form1.Hide()
         Timer1.Start()
@@ -29,7 +29,7 @@ Public Class ServerSettings
         If wClient.IsBusy Then Exit Sub
         Dim shellApp As New Shell()
         Dim destination As String = serverpath
-        Dim ZipToUnpack As String = resourcesfolder
+        Dim ZipToUnpack As String = resourcesZip
         ' ExtractToDirectory throws if a file it would write already exists in the destination
         ' folder, so the archive is unpacked into a new folder and moved over it, replacing such files.
         Dim unpacked As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
@@ -41,7 +41,7 @@ Public Class ServerSettings
     End Sub
 
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
-        My.Computer.FileSystem.DeleteFile(resourcesfolder)
+        My.Computer.FileSystem.DeleteFile(resourcesZip)
         My.Application.DoEvents()
         ' Timer2 waited for the first download, so wClient is free for this one; Timer4 waits until
         ' it has finished.
