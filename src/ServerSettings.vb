@@ -1,5 +1,3 @@
-Imports Shell32
-
 ''' <summary>
 ''' Each timer tick does one step, stops its own timer and starts the next, so every step runs once
 ''' in order.
@@ -27,7 +25,6 @@ Public Class ServerSettings
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         If wClient.IsBusy Then Exit Sub
-        Dim shellApp As New Shell()
         Dim destination As String = serverpath
         Dim ZipToUnpack As String = resourcesZip
         ' ExtractToDirectory throws if a file it would write already exists in the destination
@@ -56,7 +53,6 @@ Public Class ServerSettings
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
 
         If wClient.IsBusy Then Exit Sub
-        Dim shellApp As New Shell()
         Dim destination As String = serverpath
         Dim ZipToUnpack As String = serverpath & "\server.zip"
         Dim unpacked As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
